@@ -232,7 +232,7 @@ Public Class frmAbout
         End If
     End Sub
 
-    Private Function ValidateLicense(license As Portable.Licensing.License) As String
+    Friend Function ValidateLicense(license As Portable.Licensing.License) As String
 
         Dim strError As String = ""
         Dim failures = license.Validate().ExpirationDate().And().Signature(validationKey).AssertValidLicense()

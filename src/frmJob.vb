@@ -281,7 +281,7 @@ Public Class frmJob
     Private Sub AddChildNodes(ByVal tn As TreeNode, ByVal DirPath As String)
         Dim di As New DirectoryInfo(DirPath)
         Try
-            For Each dir In di.GetDirectories()
+            For Each dir As DirectoryInfo In di.GetDirectories()
                 If chkShowHidden.Checked = False Then
                     If ((dir.Attributes And FileAttributes.Hidden) <> FileAttributes.Hidden) Then
                         Dim nodeDir As New TreeNode(dir.Name)
@@ -385,12 +385,12 @@ Public Class frmJob
     End Sub
 
     ''' <summary>
-    ''' Only nodes whose ImageKey is "Folder" get a trailing backslash. btnAdd relies on that
-    ''' backslash to decide between Folder and File.
+    ''' Only nodes whose ImageKey is "Folder" get a trailing directory separator. btnAdd relies on
+    ''' that separator to decide between Folder and File.
     ''' </summary>
     Private Sub TV_Explorer_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TV_Explorer.AfterSelect
         If e.Node.ImageKey = "Folder" Then
-            txtFileFolder.Text = e.Node.Tag.ToString & "\"
+            txtFileFolder.Text = e.Node.Tag.ToString & Path.DirectorySeparatorChar
         Else
             txtFileFolder.Text = e.Node.Tag.ToString
         End If
@@ -494,9 +494,9 @@ Public Class frmJob
         Dim strName As String
 
         If txtFileFolder.Text > "" Then
-            ' The type comes only from a trailing backslash. The same path can be added more than
+            ' The type comes only from a trailing directory separator. The same path can be added more than
             ' once; nothing checks for duplicates.
-            If Strings.Right(txtFileFolder.Text, 1) = "\" Then
+            If Strings.Right(txtFileFolder.Text, 1) = Path.DirectorySeparatorChar Then
                 strType = "Folder"
             Else
                 strType = "File"
@@ -506,16 +506,16 @@ Public Class frmJob
                 ' For a folder, the part up to the first backslash and the trailing backslash are
                 ' dropped, then backslashes and spaces become underscores. For example,
                 ' "C:\Users\Docs\My Files\" becomes "Users_Docs_My_Files".
-                Dim Pos As Integer = InStr(txtFileFolder.Text, "\")
+                Dim Pos As Integer = InStr(txtFileFolder.Text, Path.DirectorySeparatorChar)
                 strName = Strings.Right(txtFileFolder.Text, Len(txtFileFolder.Text) - Pos)
                 strName = Strings.Left(strName, Len(strName) - 1)
-                strName = Replace(strName, "\", "_")
+                strName = Replace(strName, Path.DirectorySeparatorChar, "_")
             Else
                 ' For a file only the last path segment is kept, so "C:\Data\report 1.txt" becomes
                 ' "report_1.txt".
-                Dim RevPos As Integer = InStrRev(txtFileFolder.Text, "\")
+                Dim RevPos As Integer = InStrRev(txtFileFolder.Text, Path.DirectorySeparatorChar)
                 strName = Strings.Right(txtFileFolder.Text, Len(txtFileFolder.Text) - RevPos)
-                strName = Replace(strName, "\", "_")
+                strName = Replace(strName, Path.DirectorySeparatorChar, "_")
             End If
             strName = Replace(strName, " ", "_")
 
