@@ -119,13 +119,6 @@ Public Class frmFTP
         ' confirm they want to save the settings
         Dim vbResult As MsgBoxResult = MsgBox("Are you sure you want to save these " & strFTPType & " settings?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo)
         If vbResult = MsgBoxResult.Yes Then
-            ' set the relevant radio button to checked
-            If strFTPType = "FTP" Then
-                frmJob.radFTP.Checked = True
-            Else
-                frmJob.radSFTP.Checked = True
-            End If
-
             frmJob.txtLocation.Text = Me.txtHost.Text
 
             ' save variables so that they can be saved in the XML file
@@ -143,6 +136,13 @@ Public Class frmFTP
                 frmJob.strSFTPPath = Me.txtPath.Text
                 frmJob.strSFTPFingerprint = Me.txtFingerprint.Text
                 frmJob.strSFTPAltTempFolder = Me.txtAltTempFolder.Text
+            End If
+            ' set the relevant radio button to checked, once its settings are handed over (its
+            ' CheckedChanged handler refuses the change while they are empty)
+            If strFTPType = "FTP" Then
+                frmJob.radFTP.Checked = True
+            Else
+                frmJob.radSFTP.Checked = True
             End If
 
         End If

@@ -549,9 +549,11 @@ Public Class frmJob
     Private Sub btnRemove_Click(sender As Object, e As EventArgs) Handles btnRemove.Click
         If dgvBackups.SelectedRows.Count > 0 Then
             Dim delRow As Integer = dgvBackups.CurrentRow.Index
-            dgvBackups.Rows.RemoveAt(delRow)
+            ' The row is deleted through its bound item, as Mono's grid drops no bound row on
+            ' Rows.RemoveAt.
+            CType(dgvBackups.Rows(delRow).DataBoundItem, DataRowView).Delete()
             dgvBackups.Update()
-            ' Deleting through the bound grid only marks the DataRow as Deleted; AcceptChanges
+            ' Deleting through the bound item only marks the DataRow as Deleted; AcceptChanges
             ' then drops it from dtFolderFiles, so Rows.Count and row indexes match the visible
             ' list again when the job is saved.
             dtFolderFiles.AcceptChanges()

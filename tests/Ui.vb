@@ -27,6 +27,8 @@ Module Ui
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.Start()
         ready.WaitOne()
+        ' As frmAbout does first at every start.
+        ZipBackUp.gstrAppPath = ZipBackUp.My.Application.Info.DirectoryPath
         Return uiHost
     End Function
 
@@ -84,7 +86,7 @@ Module Ui
 
     ReadOnly Property Forms As ZipBackUp.My.MyProject.MyForms
         Get
-            Return ZipBackUp.My.MyProject.Forms
+            Return CType(Host.Invoke(Function() ZipBackUp.My.MyProject.Forms), ZipBackUp.My.MyProject.MyForms)
         End Get
     End Property
 
@@ -119,6 +121,20 @@ Module Ui
         Dim section = XElement.Load(JobsFile).Elements("section").FirstOrDefault(Function(s) CStr(s.@name) = name)
         If section Is Nothing Then Return Nothing
         Return section.Elements("entry").ToDictionary(Function(e) CStr(e.@name), Function(e) e.Value)
+    End Function
+
+    ''' <summary>
+    ''' Starts a waiting program named holdopen.exe (a copy of sleep) and puts first on PATH another
+    ''' holdopen.exe that writes the returned marker file, so that starting it by name is seen.
+    ''' </summary>
+    Function StartHoldOpen(ByRef marker As String) As Process
+        Dim running = NewFolder(), onPath = NewFolder()
+        File.Copy("/bin/sleep", Path.Combine(running, "holdopen.exe"))
+        marker = Path.Combine(onPath, "started")
+        File.WriteAllText(Path.Combine(onPath, "holdopen.exe"), "#!/bin/sh" & vbLf & "echo started > '" & marker & "'" & vbLf)
+        Process.Start("chmod", "+x '" & Path.Combine(onPath, "holdopen.exe") & "' '" & Path.Combine(running, "holdopen.exe") & "'").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", onPath & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Return Process.Start(New ProcessStartInfo(Path.Combine(running, "holdopen.exe"), "600") With {.UseShellExecute = False})
     End Function
 
     Function NewFolder() As String
