@@ -12,6 +12,7 @@ start_servers() {
     ZBU_FTP_PID=$!
     id "$ZBU_SFTP_USER" >/dev/null 2>&1 || useradd -m -d "$ZBU_SFTP_ROOT" -s /bin/sh "$ZBU_SFTP_USER"
     echo "$ZBU_SFTP_USER:$ZBU_SFTP_PASSWORD" | chpasswd
+    find "$ZBU_SFTP_ROOT" -mindepth 1 -delete
     mkdir -p /run/sshd
     ssh-keygen -q -t ed25519 -N '' -f "$ZBU_SERVERS_DIR/host_ed25519"
     /usr/sbin/sshd -D -e -f /dev/null -h "$ZBU_SERVERS_DIR/host_ed25519" -o ListenAddress=127.0.0.1 -p 22 \

@@ -127,8 +127,7 @@ Public Class frmMain
                     End If
                     strFTPPath = JobXml.GetValue(mstrJob, "SFTPPath")
                     strFingerprint = JobXml.GetValue(mstrJob, "SFTPFingerprint")
-                    ' SFTP jobs read the same FTPAltTempFolder key as FTP jobs.
-                    strAltTemp = JobXml.GetValue(mstrJob, "FTPAltTempFolder")
+                    strAltTemp = JobXml.GetValue(mstrJob, "SFTPAltTempFolder")
             End Select
         End Using
         ' The program named in StopJob is closed before any archive is made. It is started again

@@ -36,18 +36,15 @@ Module Ui
         Host.Invoke(action)
     End Sub
 
-    ''' <summary>Runs the action on the UI thread, answering each message box; returns their texts.</summary>
-    Function Answering(answer As DialogResult, action As Action) As List(Of String)
-        Dim texts As New List(Of String)
+    ''' <summary>Runs the action on the UI thread; each form that opens meanwhile is handed to handle once.</summary>
+    Sub Meanwhile(handle As Action(Of Form), action As Action)
         Run(Sub()
+                Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
                 AddHandler timer.Tick,
                     Sub()
-                        For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            If box.GetType().Name = "MessageBoxForm" AndAlso box.DialogResult = DialogResult.None Then
-                                texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
-                                box.DialogResult = answer
-                            End If
+                        For Each opened As Form In Application.OpenForms.Cast(Of Form).ToList()
+                            If opened.Visible AndAlso seen.Add(opened) Then handle(opened)
                         Next
                     End Sub
                 timer.Start()
@@ -57,6 +54,16 @@ Module Ui
                     timer.Dispose()
                 End Try
             End Sub)
+    End Sub
+
+    ''' <summary>Runs the action on the UI thread, answering each message box; returns their texts.</summary>
+    Function Answering(answer As DialogResult, action As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        Meanwhile(Sub(box)
+                      If box.GetType().Name <> "MessageBoxForm" Then Return
+                      texts.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                      box.DialogResult = answer
+                  End Sub, action)
         Return texts
     End Function
 
