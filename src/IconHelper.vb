@@ -23,7 +23,7 @@ Public Class IconHelper
         End If
         Dim plain As New Bitmap(pixels, pixels)
         Using g As Graphics = Graphics.FromImage(plain)
-            g.FillRectangle(If(Path.HasExtension(FullPath), Brushes.White, Brushes.Goldenrod), 4, 6, pixels - 8, pixels - 10)
+            g.FillRectangle(If(Directory.Exists(FullPath) OrElse Not Path.HasExtension(FullPath), Brushes.Goldenrod, Brushes.White), 4, 6, pixels - 8, pixels - 10)
             g.DrawRectangle(Pens.Gray, 4, 6, pixels - 8, pixels - 10)
         End Using
         Return plain
