@@ -17,7 +17,6 @@ Namespace Microsoft.Win32.TaskScheduler
         Thursday = 16
         Friday = 32
         Saturday = 64
-        AllDays = 127
     End Enum
 
     Public MustInherit Class Trigger
