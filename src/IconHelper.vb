@@ -1,7 +1,6 @@
 Imports System.IO
 
 Public Enum IconSizes
-    Small16x16
     Large32x32
 End Enum
 
@@ -11,7 +10,7 @@ End Enum
 ''' </summary>
 Public Class IconHelper
     Public Shared Function GetIconImage(ByVal FullPath As String, ByVal Size As IconSizes) As Image
-        Dim pixels As Integer = If(Size = IconSizes.Large32x32, 32, 16)
+        Const pixels As Integer = 32
         If File.Exists(FullPath) Then
             Try
                 Using fileIcon As Icon = Icon.ExtractAssociatedIcon(FullPath)

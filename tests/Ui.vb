@@ -18,7 +18,6 @@ Module Ui
         Dim uiHost As Control = Nothing
         Dim uiThread As New Thread(Sub()
                                        uiHost = New Control()
-                                       uiHost.CreateControl()
                                        Dim handle = uiHost.Handle
                                        ready.Set()
                                        Application.Run()
