@@ -365,7 +365,7 @@ Public Class frmJob
                 Dim commonDesktopPath As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonDesktopDirectory)
                 Dim desktopPath As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
                 AddChildNodes(e.Node, desktopPath)
-                AddChildNodes(e.Node, commonDesktopPath)
+                If commonDesktopPath > "" Then AddChildNodes(e.Node, commonDesktopPath)
             Else
                 e.Cancel = True
                 MessageBox.Show("The CD or DVD drive is empty.", "Drive Info...", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -59,6 +59,25 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Sub DesktopNodeListsTheDesktopAndItsItemsCanBeAdded()
+        Dim desktop = Path.Combine(NewFolder(), "Desktop")
+        Directory.CreateDirectory(Path.Combine(desktop, "Projects"))
+        File.WriteAllText(Path.Combine(desktop, "notes.txt"), "x")
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desktop)
+        Run(Sub()
+                Dim job = Forms.frmJob
+                job.mstrMode = "Add"
+                job.Show()
+                Dim node = job.TV_Explorer.Nodes(0)
+                node.Expand()
+                Assert.Equal({"Desktop", "Projects", "notes.txt"}, {node.Text}.Concat(node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text)))
+                job.TV_Explorer.SelectedNode = node.Nodes(1)
+                Click(job, "btnAdd_Click")
+                Assert.Equal(Path.Combine(desktop, "notes.txt"), job.dgvBackups.Rows(0).Cells("ItemLocation").Value)
+            End Sub)
+    End Sub
+
+    <Fact>
     Sub SaveRefusesEmptyNameOrLocationAndCancelWritesNothing()
         File.Delete(JobsFile)
         Run(Sub()
