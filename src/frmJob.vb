@@ -385,11 +385,12 @@ Public Class frmJob
     End Sub
 
     ''' <summary>
-    ''' Only nodes whose ImageKey is "Folder" get a trailing directory separator. btnAdd relies on
+    ''' Folder nodes, the special folder roots and folders keyed by their path among them, get a
+    ''' trailing directory separator unless they end in one, as a drive root does. btnAdd relies on
     ''' that separator to decide between Folder and File.
     ''' </summary>
     Private Sub TV_Explorer_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TV_Explorer.AfterSelect
-        If e.Node.ImageKey = "Folder" Then
+        If e.Node.ImageKey = "Folder" OrElse (Directory.Exists(e.Node.Tag.ToString) AndAlso Not e.Node.Tag.ToString.EndsWith(Path.DirectorySeparatorChar)) Then
             txtFileFolder.Text = e.Node.Tag.ToString & Path.DirectorySeparatorChar
         Else
             txtFileFolder.Text = e.Node.Tag.ToString
@@ -505,10 +506,11 @@ Public Class frmJob
             If strType = "Folder" Then
                 ' For a folder, the part up to the first backslash and the trailing backslash are
                 ' dropped, then backslashes and spaces become underscores. For example,
-                ' "C:\Users\Docs\My Files\" becomes "Users_Docs_My_Files".
+                ' "C:\Users\Docs\My Files\" becomes "Users_Docs_My_Files", and a drive root such as
+                ' "C:\" gets an empty name.
                 Dim Pos As Integer = InStr(txtFileFolder.Text, Path.DirectorySeparatorChar)
                 strName = Strings.Right(txtFileFolder.Text, Len(txtFileFolder.Text) - Pos)
-                strName = Strings.Left(strName, Len(strName) - 1)
+                If strName > "" Then strName = Strings.Left(strName, Len(strName) - 1)
                 strName = Replace(strName, Path.DirectorySeparatorChar, "_")
             Else
                 ' For a file only the last path segment is kept, so "C:\Data\report 1.txt" becomes
