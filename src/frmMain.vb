@@ -134,15 +134,14 @@ Public Class frmMain
         ' at the end.
         If strJobStopper > "" Then
             Dim strJob As String = strJobStopper
-            ' The StopJob value needs a dot. Without one InStr returns 0 and Left is given -1,
-            ' which throws. Only the text before the first dot is matched.
-            Dim strFileWithoutEXE As String = Strings.Left(strJob, InStr(strJob, ".") - 1)
+            ' Only the text before the first dot is matched; a value without a dot is matched whole.
+            Dim strFileWithoutEXE As String = strJob
+            If InStr(strJob, ".") > 0 Then strFileWithoutEXE = Strings.Left(strJob, InStr(strJob, ".") - 1)
             Dim processes() As Process
             processes = Process.GetProcesses
             For Each SingleProcess As Process In processes
-                ' This is a substring match, so any process whose name contains the text
-                ' qualifies.
-                If SingleProcess.ProcessName.Contains(strFileWithoutEXE) Then
+                ' The whole name must match, in any case.
+                If String.Equals(SingleProcess.ProcessName, strFileWithoutEXE, StringComparison.OrdinalIgnoreCase) Then
                     ' A process with no main window returns False here and is skipped. Only the
                     ' first process that accepts the close request is handled before the loop
                     ' ends.
@@ -181,14 +180,20 @@ Public Class frmMain
                           .Arguments = Convert.ToString("a -t7z """) & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
                           .WindowStyle = ProcessWindowStyle.Normal
                         }
-                        Dim doprocess As Process = Process.Start(datProcess)
-                        ' Waiting keeps the archives sequential. In the upload branches, it also
-                        ' ensures every archive is complete before PutFiles runs.
-                        doprocess.WaitForExit()
+                        Using doprocess As Process = Process.Start(datProcess)
+                            ' Waiting keeps the archives sequential. In the upload branches, it also
+                            ' ensures every archive is complete before PutFiles runs. Any exit code
+                            ' but 0 (a warning or an error) fails the job.
+                            doprocess.WaitForExit()
+                            If doprocess.ExitCode <> 0 Then Throw New Exception("7-Zip ended with code " & doprocess.ExitCode & " on " & sourcedir)
+                        End Using
                     Next
                 Catch ex As Exception
-                    ' The caller only receives False. btnRun shows no message in that case.
+                    ' The stopped program is started again and, unless the run is scheduled, the
+                    ' error is shown.
                     Console.WriteLine("Error: {0}", ex)
+                    If strJobStopper > "" Then Process.Start(strJobStopper)
+                    If Not mblnScheduled Then MsgBox("Error: " & ex.Message, MsgBoxStyle.Critical)
                     Return False
                 End Try
             Case "FTP"
@@ -252,8 +257,10 @@ Public Class frmMain
                               .Arguments = Convert.ToString("a -t7z """) & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
                               .WindowStyle = ProcessWindowStyle.Normal
                             }
-                            Dim doprocess As Process = Process.Start(datProcess)
-                            doprocess.WaitForExit()
+                            Using doprocess As Process = Process.Start(datProcess)
+                                doprocess.WaitForExit()
+                                If doprocess.ExitCode <> 0 Then Throw New Exception("7-Zip ended with code " & doprocess.ExitCode & " on " & sourcedir)
+                            End Using
                         Next
                         ' Every file in the staging folder is uploaded. Files already there from
                         ' an earlier run in the same minute go too. The local copies are not
@@ -269,6 +276,8 @@ Public Class frmMain
                     End Using
                 Catch ex As Exception
                     Console.WriteLine("Error: {0}", ex)
+                    If strJobStopper > "" Then Process.Start(strJobStopper)
+                    If Not mblnScheduled Then MsgBox("Error: " & ex.Message, MsgBoxStyle.Critical)
                     Return False
                 End Try
             Case "SFTP"
@@ -329,8 +338,10 @@ Public Class frmMain
                               .Arguments = Convert.ToString("a -t7z """) & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
                               .WindowStyle = ProcessWindowStyle.Normal
                             }
-                            Dim doprocess As Process = Process.Start(datProcess)
-                            doprocess.WaitForExit()
+                            Using doprocess As Process = Process.Start(datProcess)
+                                doprocess.WaitForExit()
+                                If doprocess.ExitCode <> 0 Then Throw New Exception("7-Zip ended with code " & doprocess.ExitCode & " on " & sourcedir)
+                            End Using
                         Next
                         result = session.PutFiles(strAltTempFolder & "\*", strFTPPath, False, transferOptions)
 
@@ -341,11 +352,13 @@ Public Class frmMain
                     End Using
                 Catch ex As Exception
                     Console.WriteLine("Error: {0}", ex)
+                    If strJobStopper > "" Then Process.Start(strJobStopper)
+                    If Not mblnScheduled Then MsgBox("Error: " & ex.Message, MsgBoxStyle.Critical)
                     Return False
                 End Try
         End Select
-        ' This is reached only when no branch returned False. After a failed backup, the program
-        ' stopped above is not started again.
+        ' This is reached only when no branch returned False; a failed branch starts the program
+        ' again itself.
         If strJobStopper > "" Then
             Process.Start(strJobStopper)
         End If

@@ -14,9 +14,9 @@ Public Class frmProgStop
         Dim ProcessList As Process() = Process.GetProcesses()
         For Each pr As Process In ProcessList
 
-            ' This is a substring match, and the loop stops after the first process that accepts
-            ' the close request.
-            If pr.ProcessName.Contains(Prg) Then
+            ' The whole name must match, in any case, and the loop stops after the first process
+            ' that accepts the close request.
+            If String.Equals(pr.ProcessName, Prg, StringComparison.OrdinalIgnoreCase) Then
                 If pr.CloseMainWindow Then
                     pr.CloseMainWindow()
                     ' Allows up to 5 seconds for a graceful exit before killing.

@@ -73,7 +73,13 @@ Public Class JobTests
                 Assert.Equal({"Desktop", "Projects", "notes.txt"}, {node.Text}.Concat(node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text)))
                 job.TV_Explorer.SelectedNode = node.Nodes(1)
                 Click(job, "btnAdd_Click")
-                Assert.Equal(Path.Combine(desktop, "notes.txt"), job.dgvBackups.Rows(0).Cells("ItemLocation").Value)
+                ' The Desktop root and the drive root "/" are folders too.
+                For Each root In {node, job.TV_Explorer.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "/")}
+                    job.TV_Explorer.SelectedNode = root
+                    Click(job, "btnAdd_Click")
+                Next
+                Assert.Equal({"File", Path.Combine(desktop, "notes.txt"), "notes.txt", "Folder", desktop & "/", desktop.Substring(1).Replace("/", "_"), "Folder", "/", ""},
+                             job.dgvBackups.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value.ToString())))
             End Sub)
     End Sub
 
@@ -169,11 +175,18 @@ Public Class JobTests
                 Forms.frmJob.mstrMode = "Add"
                 Forms.frmJob.Show()
                 finder.Show()
-                finder.txtProg.Text = "holdopen.exe"
+                finder.txtProg.Text = "hold.exe"
             End Sub)
+        ' A part of the name matches nothing; the whole name matches in any case.
+        Assert.Empty(Answering(DialogResult.OK, Sub() Click(finder, "btnCloseProg_Click")))
+        Assert.False(holdOpen.HasExited)
+        Run(Sub() finder.txtProg.Text = "HoldOpen.exe")
         Assert.Equal({"Closed!"}, Answering(DialogResult.OK, Sub() Click(finder, "btnCloseProg_Click")))
         Assert.True(holdOpen.WaitForExit(5000))
-        Run(Sub() Click(finder, "cbStartProg_Click"))
+        Run(Sub()
+                finder.txtProg.Text = "holdopen.exe"
+                Click(finder, "cbStartProg_Click")
+            End Sub)
         Assert.True(SpinWait.SpinUntil(Function() File.Exists(marker), 5000))
         Run(Sub() Click(finder, "BtnExitCopy_Click"))
         Assert.Equal("holdopen.exe", Forms.frmJob.txtStopProg.Text)

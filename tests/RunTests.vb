@@ -50,12 +50,23 @@ Public Class RunTests
     <Fact>
     Sub RunNowToAFolderStopsTheProgramArchivesEachItemAndStartsItAgain()
         Dim dest = NewFolder(), marker As String = Nothing
+        ' Another program whose name holds the one to stop, started first, is left running.
+        Dim other = Path.Combine(NewFolder(), "myholdopen.exe")
+        File.Copy("/bin/sleep", other)
+        Process.Start("chmod", "+x '" & other & "'").WaitForExit()
+        Dim unrelated = Process.Start(New ProcessStartInfo(other, "600") With {.UseShellExecute = False})
         Dim holdOpen = StartHoldOpen(marker)
         WriteJobs(("Local", WithItems("BackupType", "Folder", "BackupLocation", dest, "StopJob", "holdopen.exe")))
         Assert.Equal({"Done!"}, RunNow())
         Assert.True(holdOpen.HasExited)
+        Assert.False(unrelated.HasExited)
+        unrelated.Kill()
         Assert.True(SpinWait.SpinUntil(Function() File.Exists(marker), 5000))
         AssertArchives(Directory.GetDirectories(dest, "Local_*").Single())
+        ' 7-Zip's warning on an item that is gone fails the run.
+        CloseForms()
+        WriteJobs(("Local", {{"Items", "1"}, {"BackupType", "Folder"}, {"BackupLocation", dest}, {"Type1", "Folder"}, {"FileFolder1", Path.Combine(Source, "gone") & "/"}, {"Name1", "gone"}}))
+        Assert.Equal({"Error: 7-Zip ended with code 1 on " & Path.Combine(Source, "gone") & "/"}, RunNow())
     End Sub
 
     <Fact>
@@ -72,9 +83,14 @@ Public Class RunTests
     Sub RunNowBySftpRefusesAWrongHostKeyAndUploadsWithTheRightOne()
         Dim root = Environment.GetEnvironmentVariable("ZBU_SFTP_ROOT"), staging = NewFolder()
         Dim job = Function(fingerprint As String) ("SftpUp", WithItems("BackupType", "SFTP", "SFTPHost", "localhost", "SFTPUser", Environment.GetEnvironmentVariable("ZBU_SFTP_USER"),
-            "SFTPPassword", Encrypt(Environment.GetEnvironmentVariable("ZBU_SFTP_PASSWORD")), "SFTPPath", root, "SFTPFingerprint", fingerprint, "SFTPAltTempFolder", staging))
+            "SFTPPassword", Encrypt(Environment.GetEnvironmentVariable("ZBU_SFTP_PASSWORD")), "SFTPPath", root, "SFTPFingerprint", fingerprint, "SFTPAltTempFolder", staging, "StopJob", "holdopen"))
+        ' A refused host key is shown, and the stopped program (named without a dot) starts again.
+        Dim marker As String = Nothing
+        Dim holdOpen = StartHoldOpen(marker)
         WriteJobs(job("ssh-ed25519 255 AAAAC3NzaC1lZDI1NTE5AAAAIOMqqnkVzrm0SdG6UOoqKLsabgH5C9okWi0dh2l9GKJl"))
-        Assert.Empty(RunNow())
+        Assert.StartsWith("Error: ", RunNow().Single())
+        Assert.True(holdOpen.HasExited)
+        Assert.True(SpinWait.SpinUntil(Function() File.Exists(marker), 5000))
         Assert.Empty(Directory.GetDirectories(root, "SftpUp_*"))
         CloseForms()
         WriteJobs(job(Environment.GetEnvironmentVariable("ZBU_SFTP_FINGERPRINT")))

@@ -130,15 +130,18 @@ Module Ui
     End Function
 
     ''' <summary>
-    ''' Starts a waiting program named holdopen.exe (a copy of sleep) and puts first on PATH another
-    ''' holdopen.exe that writes the returned marker file, so that starting it by name is seen.
+    ''' Starts a waiting program named holdopen.exe (a copy of sleep) and puts first on PATH a
+    ''' holdopen.exe and a holdopen that write the returned marker file, so that starting it by name
+    ''' is seen.
     ''' </summary>
     Function StartHoldOpen(ByRef marker As String) As Process
         Dim running = NewFolder(), onPath = NewFolder()
         File.Copy("/bin/sleep", Path.Combine(running, "holdopen.exe"))
         marker = Path.Combine(onPath, "started")
-        File.WriteAllText(Path.Combine(onPath, "holdopen.exe"), "#!/bin/sh" & vbLf & "echo started > '" & marker & "'" & vbLf)
-        Process.Start("chmod", "+x '" & Path.Combine(onPath, "holdopen.exe") & "' '" & Path.Combine(running, "holdopen.exe") & "'").WaitForExit()
+        For Each name In {"holdopen.exe", "holdopen"}
+            File.WriteAllText(Path.Combine(onPath, name), "#!/bin/sh" & vbLf & "echo started > '" & marker & "'" & vbLf)
+        Next
+        Process.Start("chmod", "+x '" & Path.Combine(onPath, "holdopen.exe") & "' '" & Path.Combine(onPath, "holdopen") & "' '" & Path.Combine(running, "holdopen.exe") & "'").WaitForExit()
         Environment.SetEnvironmentVariable("PATH", onPath & ":" & Environment.GetEnvironmentVariable("PATH"))
         Return Process.Start(New ProcessStartInfo(Path.Combine(running, "holdopen.exe"), "600") With {.UseShellExecute = False})
     End Function
