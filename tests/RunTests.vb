@@ -51,10 +51,7 @@ Public Class RunTests
     Sub RunNowToAFolderStopsTheProgramArchivesEachItemAndStartsItAgain()
         Dim dest = NewFolder(), marker As String = Nothing
         ' Another program whose name holds the one to stop, started first, is left running.
-        Dim other = Path.Combine(NewFolder(), "myholdopen.exe")
-        File.Copy("/bin/sleep", other)
-        Process.Start("chmod", "+x '" & other & "'").WaitForExit()
-        Dim unrelated = Process.Start(New ProcessStartInfo(other, "600") With {.UseShellExecute = False})
+        Dim unrelated = StartWaiting("myholdopen.exe")
         Dim holdOpen = StartHoldOpen(marker)
         WriteJobs(("Local", WithItems("BackupType", "Folder", "BackupLocation", dest, "StopJob", "holdopen.exe")))
         Assert.Equal({"Done!"}, RunNow())

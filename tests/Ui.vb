@@ -135,15 +135,22 @@ Module Ui
     ''' is seen.
     ''' </summary>
     Function StartHoldOpen(ByRef marker As String) As Process
-        Dim running = NewFolder(), onPath = NewFolder()
-        File.Copy("/bin/sleep", Path.Combine(running, "holdopen.exe"))
+        Dim onPath = NewFolder()
         marker = Path.Combine(onPath, "started")
         For Each name In {"holdopen.exe", "holdopen"}
             File.WriteAllText(Path.Combine(onPath, name), "#!/bin/sh" & vbLf & "echo started > '" & marker & "'" & vbLf)
         Next
-        Process.Start("chmod", "+x '" & Path.Combine(onPath, "holdopen.exe") & "' '" & Path.Combine(onPath, "holdopen") & "' '" & Path.Combine(running, "holdopen.exe") & "'").WaitForExit()
+        Process.Start("chmod", "+x '" & Path.Combine(onPath, "holdopen.exe") & "' '" & Path.Combine(onPath, "holdopen") & "'").WaitForExit()
         Environment.SetEnvironmentVariable("PATH", onPath & ":" & Environment.GetEnvironmentVariable("PATH"))
-        Return Process.Start(New ProcessStartInfo(Path.Combine(running, "holdopen.exe"), "600") With {.UseShellExecute = False})
+        Return StartWaiting("holdopen.exe")
+    End Function
+
+    ''' <summary>Starts a copy of sleep under the given name, waiting ten minutes.</summary>
+    Function StartWaiting(name As String) As Process
+        Dim running = Path.Combine(NewFolder(), name)
+        File.Copy("/bin/sleep", running)
+        Process.Start("chmod", "+x '" & running & "'").WaitForExit()
+        Return Process.Start(New ProcessStartInfo(running, "600") With {.UseShellExecute = False})
     End Function
 
     Function NewFolder() As String
