@@ -252,7 +252,7 @@ Public Class frmAbout
 
     End Function
 
-    Private Sub Form1_MouseDown(sender As Object, e As Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub frmAbout_MouseDown(sender As Object, e As Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             IsFormBeingDragged = True
             MouseDownX = e.X
@@ -260,7 +260,7 @@ Public Class frmAbout
         End If
     End Sub
 
-    Private Sub Form1_MouseUp(sender As Object, e As Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub frmAbout_MouseUp(sender As Object, e As Windows.Forms.MouseEventArgs) Handles Me.MouseUp
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             IsFormBeingDragged = False
@@ -268,7 +268,7 @@ Public Class frmAbout
 
     End Sub
 
-    Private Sub Form1_MouseMove(sender As Object, e As Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub frmAbout_MouseMove(sender As Object, e As Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If IsFormBeingDragged Then
             Dim temp As Point
             temp = Location

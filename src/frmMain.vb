@@ -12,7 +12,7 @@ Public Class frmMain
     Public mstrJob As String
     Public mblnScheduled As Boolean = False
 
-    Private Sub frmJob_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If dtFolderFiles IsNot Nothing Then
             dtFolderFiles.Dispose()
         End If
