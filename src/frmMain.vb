@@ -79,7 +79,7 @@ Public Class frmMain
         Dim blnSeparateFolder As Boolean
         ' Taken once per run, so every archive and folder from one run shares the same stamp. Two
         ' runs of a job within the same minute produce the same names.
-        Dim strDate As String = (Format(NOW(), "yyyyMMdd_HHmm"))
+        Dim strDate As String = Format(Now, "yyyyMMdd_HHmm")
 
 
         JobXml.Name = gstrAppPath & "\BackupJobs.xml"
@@ -133,10 +133,9 @@ Public Class frmMain
         ' The program named in StopJob is closed before any archive is made. It is started again
         ' at the end.
         If strJobStopper > "" Then
-            Dim strJob As String = strJobStopper
             ' Only the text before the first dot is matched; a value without a dot is matched whole.
-            Dim strFileWithoutEXE As String = strJob
-            If InStr(strJob, ".") > 0 Then strFileWithoutEXE = Strings.Left(strJob, InStr(strJob, ".") - 1)
+            Dim strFileWithoutEXE As String = strJobStopper
+            If InStr(strJobStopper, ".") > 0 Then strFileWithoutEXE = Strings.Left(strJobStopper, InStr(strJobStopper, ".") - 1)
             Dim processes() As Process
             processes = Process.GetProcesses
             For Each SingleProcess As Process In processes
@@ -177,7 +176,7 @@ Public Class frmMain
                         ' compression level 5.
                         Dim datProcess As New ProcessStartInfo() With {
                           .FileName = "7zG.exe",
-                          .Arguments = Convert.ToString("a -t7z """) & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
+                          .Arguments = "a -t7z """ & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
                           .WindowStyle = ProcessWindowStyle.Normal
                         }
                         Using doprocess As Process = Process.Start(datProcess)
@@ -254,7 +253,7 @@ Public Class frmMain
                             Dim destzip As String = strAltTempFolder & "\" & dtFolderFiles.Rows(x).Item("ItemName") & "_" & strDate & ".7z"
                             Dim datProcess As New ProcessStartInfo() With {
                               .FileName = "7zG.exe",
-                              .Arguments = Convert.ToString("a -t7z """) & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
+                              .Arguments = "a -t7z """ & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
                               .WindowStyle = ProcessWindowStyle.Normal
                             }
                             Using doprocess As Process = Process.Start(datProcess)
@@ -335,7 +334,7 @@ Public Class frmMain
                             Dim destzip As String = strAltTempFolder & "\" & dtFolderFiles.Rows(x).Item("ItemName") & "_" & strDate & ".7z"
                             Dim datProcess As New ProcessStartInfo() With {
                               .FileName = "7zG.exe",
-                              .Arguments = Convert.ToString("a -t7z """) & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
+                              .Arguments = "a -t7z """ & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
                               .WindowStyle = ProcessWindowStyle.Normal
                             }
                             Using doprocess As Process = Process.Start(datProcess)
@@ -411,7 +410,7 @@ Public Class frmMain
         Dim destzip As String = "\\fileserver.example\G-Drive\Backup\test.7z"
         Dim datProcess As New ProcessStartInfo() With {
           .FileName = "7zG.exe",
-          .Arguments = Convert.ToString("a -t7z """) & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
+          .Arguments = "a -t7z """ & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
           .WindowStyle = ProcessWindowStyle.Normal
         }
         Dim doprocess As Process = Process.Start(datProcess)
@@ -421,7 +420,7 @@ Public Class frmMain
         destzip = "\\fileserver.example\G-Drive\Backup\test2.7z"
         datProcess = New ProcessStartInfo() With {
           .FileName = "7zG.exe",
-          .Arguments = Convert.ToString("a -t7z """) & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
+          .Arguments = "a -t7z """ & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
           .WindowStyle = ProcessWindowStyle.Normal
         }
         doprocess = Process.Start(datProcess)
@@ -431,7 +430,7 @@ Public Class frmMain
         destzip = "\\fileserver.example\G-Drive\Backup\Outlook.pst.7z"
         datProcess = New ProcessStartInfo() With {
           .FileName = "7zG.exe",
-          .Arguments = Convert.ToString("a -t7z """) & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
+          .Arguments = "a -t7z """ & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
           .WindowStyle = ProcessWindowStyle.Normal
         }
         doprocess = Process.Start(datProcess)
@@ -596,7 +595,7 @@ Public Class frmMain
                                 ts.RootFolder.DeleteTask(mstrJob, True)
                             End Using
                         Catch ex As Exception
-                            MsgBox("Error removing Scheduled Task: " & ex.Message.ToString)
+                            MsgBox("Error removing Scheduled Task: " & ex.Message)
                         End Try
                     End If
                 End If
@@ -627,7 +626,7 @@ Public Class frmMain
                             ts.RootFolder.DeleteTask(mstrJob, True)
                         End Using
                     Catch ex As Exception
-                        MsgBox("Error removing Scheduled Task: " & ex.Message.ToString)
+                        MsgBox("Error removing Scheduled Task: " & ex.Message)
                     End Try
                 Else
                     Exit Sub
@@ -649,13 +648,11 @@ Public Class frmMain
 
     Private Sub frmMain_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Dim intSpaceAboveButtons As Integer
-        Dim intTotalHeight As Integer
         Dim intWidthAvailable As Integer
         Dim mypadding As System.Windows.Forms.Padding
 
-        ' 417 is the form's MinimumSize height. At or below it the designer layout is kept
-        ' unchanged.
-        If Me.Height <= 417 Then Exit Sub
+        ' At or below the form's MinimumSize height the designer layout is kept unchanged.
+        If Me.Height <= Me.MinimumSize.Height Then Exit Sub
 
         'Calculate a reasonable height for the 2 data list views
         intSpaceAboveButtons = btnRun.Top - listJobs.Top - 20   ' Total amount of space
