@@ -237,7 +237,7 @@ Public Class frmJob
 
 
     Private Shared Function GetDropbox() As String
-        Dim bytHost = Convert.FromBase64String(File.ReadAllLines(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Dropbox\\host.db"))(1))
+        Dim bytHost = Convert.FromBase64String(File.ReadAllLines(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Dropbox\host.db"))(1))
         Return Encoding.ASCII.GetString(bytHost)
     End Function
 
@@ -247,7 +247,7 @@ Public Class frmJob
 
     Private Function GetGoogleDrive() As String
         Dim GoogleDrivePath As String = ""
-        File.Copy((Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Google\\Drive\\sync_config.db")), "temp.db", True)
+        File.Copy(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Google\Drive\sync_config.db"), "temp.db", True)
         GoogleDrivePath = File.ReadAllText("temp.db", System.Text.Encoding.ASCII)
         GoogleDrivePath = GoogleDrivePath.Substring(GoogleDrivePath.IndexOf("local_sync_root_pathvalue") + 29)
         GoogleDrivePath = GoogleDrivePath.Substring(0, GoogleDrivePath.IndexOf(Char.ConvertFromUtf32(24)))
