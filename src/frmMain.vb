@@ -171,29 +171,10 @@ Public Class frmMain
                         ' For example, location D:\Backups and name Docs give
                         ' D:\Backups\Docs_yyyyMMdd_HHmm.7z.
                         Dim destzip As String = strBackLocation & "\" & dtFolderFiles.Rows(x).Item("ItemName") & "_" & strDate & ".7z"
-                        ' The 7-Zip switches add to a 7z archive, include files open for writing
-                        ' (-ssw), recursively exclude names starting with "~" (-xr!~*.*), and use
-                        ' compression level 5.
-                        Dim datProcess As New ProcessStartInfo() With {
-                          .FileName = "7zG.exe",
-                          .Arguments = "a -t7z """ & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
-                          .WindowStyle = ProcessWindowStyle.Normal
-                        }
-                        Using doprocess As Process = Process.Start(datProcess)
-                            ' Waiting keeps the archives sequential. In the upload branches, it also
-                            ' ensures every archive is complete before PutFiles runs. Any exit code
-                            ' but 0 (a warning or an error) fails the job.
-                            doprocess.WaitForExit()
-                            If doprocess.ExitCode <> 0 Then Throw New Exception("7-Zip ended with code " & doprocess.ExitCode & " on " & sourcedir)
-                        End Using
+                        ArchiveItem(sourcedir, destzip)
                     Next
                 Catch ex As Exception
-                    ' The stopped program is started again and, unless the run is scheduled, the
-                    ' error is shown.
-                    Console.WriteLine("Error: {0}", ex)
-                    If strJobStopper > "" Then Process.Start(strJobStopper)
-                    If Not mblnScheduled Then MsgBox("Error: " & ex.Message, MsgBoxStyle.Critical)
-                    Return False
+                    Return JobFailed(ex, strJobStopper)
                 End Try
             Case "FTP"
                 Try
@@ -251,15 +232,7 @@ Public Class frmMain
                         For x = 0 To dtFolderFiles.Rows.Count - 1
                             Dim sourcedir As String = dtFolderFiles.Rows(x).Item("ItemLocation")
                             Dim destzip As String = strAltTempFolder & "\" & dtFolderFiles.Rows(x).Item("ItemName") & "_" & strDate & ".7z"
-                            Dim datProcess As New ProcessStartInfo() With {
-                              .FileName = "7zG.exe",
-                              .Arguments = "a -t7z """ & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
-                              .WindowStyle = ProcessWindowStyle.Normal
-                            }
-                            Using doprocess As Process = Process.Start(datProcess)
-                                doprocess.WaitForExit()
-                                If doprocess.ExitCode <> 0 Then Throw New Exception("7-Zip ended with code " & doprocess.ExitCode & " on " & sourcedir)
-                            End Using
+                            ArchiveItem(sourcedir, destzip)
                         Next
                         ' Every file in the staging folder is uploaded. Files already there from
                         ' an earlier run in the same minute go too. The local copies are not
@@ -274,10 +247,7 @@ Public Class frmMain
                         Directory.Delete(strAltTempFolder, True)
                     End Using
                 Catch ex As Exception
-                    Console.WriteLine("Error: {0}", ex)
-                    If strJobStopper > "" Then Process.Start(strJobStopper)
-                    If Not mblnScheduled Then MsgBox("Error: " & ex.Message, MsgBoxStyle.Critical)
-                    Return False
+                    Return JobFailed(ex, strJobStopper)
                 End Try
             Case "SFTP"
                 Try
@@ -332,15 +302,7 @@ Public Class frmMain
                         For x = 0 To dtFolderFiles.Rows.Count - 1
                             Dim sourcedir As String = dtFolderFiles.Rows(x).Item("ItemLocation")
                             Dim destzip As String = strAltTempFolder & "\" & dtFolderFiles.Rows(x).Item("ItemName") & "_" & strDate & ".7z"
-                            Dim datProcess As New ProcessStartInfo() With {
-                              .FileName = "7zG.exe",
-                              .Arguments = "a -t7z """ & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
-                              .WindowStyle = ProcessWindowStyle.Normal
-                            }
-                            Using doprocess As Process = Process.Start(datProcess)
-                                doprocess.WaitForExit()
-                                If doprocess.ExitCode <> 0 Then Throw New Exception("7-Zip ended with code " & doprocess.ExitCode & " on " & sourcedir)
-                            End Using
+                            ArchiveItem(sourcedir, destzip)
                         Next
                         result = session.PutFiles(strAltTempFolder & "\*", strFTPPath, False, transferOptions)
 
@@ -350,10 +312,7 @@ Public Class frmMain
                         Directory.Delete(strAltTempFolder, True)
                     End Using
                 Catch ex As Exception
-                    Console.WriteLine("Error: {0}", ex)
-                    If strJobStopper > "" Then Process.Start(strJobStopper)
-                    If Not mblnScheduled Then MsgBox("Error: " & ex.Message, MsgBoxStyle.Critical)
-                    Return False
+                    Return JobFailed(ex, strJobStopper)
                 End Try
         End Select
         ' This is reached only when no branch returned False; a failed branch starts the program
@@ -362,6 +321,36 @@ Public Class frmMain
             Process.Start(strJobStopper)
         End If
         Return True
+    End Function
+
+    ''' <summary>
+    ''' Makes one 7z archive of sourcedir at destzip with 7-Zip and waits for it. Waiting keeps the
+    ''' archives sequential. In the upload branches, it also ensures every archive is complete before
+    ''' PutFiles runs. Any exit code but 0 (a warning or an error) throws, which fails the job.
+    ''' </summary>
+    Private Sub ArchiveItem(ByVal sourcedir As String, ByVal destzip As String)
+        ' The 7-Zip switches add to a 7z archive, include files open for writing (-ssw), recursively
+        ' exclude names starting with "~" (-xr!~*.*), and use compression level 5.
+        Dim datProcess As New ProcessStartInfo() With {
+          .FileName = "7zG.exe",
+          .Arguments = "a -t7z """ & destzip & """ """ & sourcedir & """ -ssw -xr!~*.* -mx=5",
+          .WindowStyle = ProcessWindowStyle.Normal
+        }
+        Using doprocess As Process = Process.Start(datProcess)
+            doprocess.WaitForExit()
+            If doprocess.ExitCode <> 0 Then Throw New Exception("7-Zip ended with code " & doprocess.ExitCode & " on " & sourcedir)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A failed copy or upload branch of DoJob: the stopped program is started again and, unless the
+    ''' run is scheduled, the error is shown. Returns False, DoJob's result.
+    ''' </summary>
+    Private Function JobFailed(ByVal ex As Exception, ByVal strJobStopper As String) As Boolean
+        Console.WriteLine("Error: {0}", ex)
+        If strJobStopper > "" Then Process.Start(strJobStopper)
+        If Not mblnScheduled Then MsgBox("Error: " & ex.Message, MsgBoxStyle.Critical)
+        Return False
     End Function
 
     ''' <summary>
